@@ -30,6 +30,7 @@ int GetOpenFileNameA(OPENFILENAME *op)
 {
     char title[1024], folder[4096], filter[1024], path[4096];
     char *argv[6] = {"zenity", "--file-selection"};
+    const char *pattern;
     int argc = 2, fds[2];
     size_t len = 0;
     ssize_t n;
@@ -46,9 +47,9 @@ int GetOpenFileNameA(OPENFILENAME *op)
     /* The filter holds NUL-ended pairs of a description and a pattern; the first pair is used.
      * Mono's marshaller keeps the string's length but ends its text at the first NUL, so there
      * the pattern arrives empty and the dialog shows every file. */
-    if (op->lpstrFilter && *op->lpstrFilter && op->lpstrFilter[strlen(op->lpstrFilter) + 1]) {
-        snprintf(filter, sizeof filter, "--file-filter=%s | %s", op->lpstrFilter,
-                 op->lpstrFilter + strlen(op->lpstrFilter) + 1);
+    pattern = op->lpstrFilter && *op->lpstrFilter ? op->lpstrFilter + strlen(op->lpstrFilter) + 1 : "";
+    if (*pattern) {
+        snprintf(filter, sizeof filter, "--file-filter=%s | %s", op->lpstrFilter, pattern);
         argv[argc++] = filter;
     }
     argv[argc] = NULL;
