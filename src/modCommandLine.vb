@@ -143,7 +143,9 @@ ErrorHandler:
 		'Get the database version name
 		
 		m_strVersion = objsettings.GetString("IDCode" & CStr(intdbversion), "Name", "")
-		m_intRunCounter = objsettings.GetInteger("Settings", "RunCounter", 20)
+		' The main window's Load has already counted this start, so only a command-line run reads
+		' the counter here.
+		If m_blnCommandLine Then m_intRunCounter = objsettings.GetInteger("Settings", "RunCounter", 20)
 		
 		' A missing RunCounter reads as 20, so the about form shows on first use. The counter is
 		' then stored as 1.
