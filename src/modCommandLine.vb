@@ -97,6 +97,8 @@ ErrorHandler:
 		'open the main form if no database has been passed to the app as a command line parameter
 		
 		Dim frm_main As New frm_main
+		' The shown window is the default instance, so the file dialogs take it as their owner.
+		MDBVersionChecker.frm_main.DefInstance = frm_main
 		frm_main.txt_databasePath.Text = ""
 		' ShowDialog blocks until the form closes.
 		frm_main.ShowDialog()
