@@ -107,7 +107,7 @@ ErrHandler:
             modCommandLine.SetupDefaultSettingsINIfile()
         End If
 
-        Dim MyIniFile As New Class1.IniFile(modCommandLine.AppPath & "Settings.ini")
+        Dim MyIniFile As New IniFiles.IniFile(modCommandLine.AppPath & "Settings.ini")
         ' A missing key defaults to 20, so a first run shows the about box.
         modCommandLine.m_intRunCounter = MyIniFile.GetInteger("Settings", "RunCounter", 20)
 

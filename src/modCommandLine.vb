@@ -116,7 +116,7 @@ ErrorHandler:
 		Dim strFileName As String
 		Dim intdbversion As Integer
 		Dim taskPID As Long
-		Dim objsettings As Class1.IniFile
+		Dim objsettings As IniFiles.IniFile
 		Dim strLocationofOfficeApp As String
 		
 		strLocationofOfficeApp = ""
@@ -140,7 +140,7 @@ ErrorHandler:
 		
 		m_versionnumber = intdbversion
 		
-		objsettings = New Class1.IniFile(AppPath & "Settings.ini")
+		objsettings = New IniFiles.IniFile(AppPath & "Settings.ini")
 		
 		'Get the database version name
 		
@@ -221,12 +221,12 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		
 		Dim strSearchString As String
-        Dim objSettings As Class1.IniFile
+        Dim objSettings As IniFiles.IniFile
 
 		strSearchString = ""
 		
 		If System.IO.File.Exists(AppPath & "Settings.ini") Then
-			objSettings = New Class1.IniFile(AppPath & "Settings.ini")
+			objSettings = New IniFiles.IniFile(AppPath & "Settings.ini")
 			' An empty entry means no path has been saved for this version yet. The prompt then
 			' saves the chosen path, so later runs skip it.
 			strSearchString = objSettings.GetString("Settings", "Version" & CStr(m_versionnumber), "")
@@ -253,8 +253,8 @@ ErrorHandler:
 	Function SetupDefaultSettingsINIfile() As Object
 		On Error Resume Next
 		
-		Dim objsettings As Class1.IniFile
-		objsettings = New Class1.IniFile(AppPath & "Settings.ini")
+		Dim objsettings As IniFiles.IniFile
+		objsettings = New IniFiles.IniFile(AppPath & "Settings.ini")
 		
 		objsettings.WriteString("IDCode0", "Name", "Jet 3.0 Database or Invalid database file")
 		objsettings.WriteString("IDCode2", "Name", "Microsoft Access 2.0")
@@ -289,12 +289,12 @@ ErrorHandler:
 		Dim lRet As Integer = GetOpenFileName(OP)
 		If lRet <> 0 Then
 			Dim strAccessLocation As String
-			Dim objsettings As Class1.IniFile
+			Dim objsettings As IniFiles.IniFile
 			strAccessLocation = Trim(OP.lpstrFile)
 			
 			PromptForAccessLocation = strAccessLocation
 			
-			objsettings = New Class1.IniFile(AppPath & "Settings.ini")
+			objsettings = New IniFiles.IniFile(AppPath & "Settings.ini")
 			objsettings.WriteString("Settings", "Version" & CStr(m_versionnumber), strAccessLocation)
 		Else
 			' Cancelling returns "", which callers treat as Access not installed.

@@ -6,7 +6,7 @@ Public Class frm_mainTests
         Dim strSettings As String = AppPath() & "Settings.ini"
         File.Delete(strSettings)
         SetupDefaultSettingsINIfile()
-        Dim objSettings As New Class1.IniFile(strSettings)
+        Dim objSettings As New IniFiles.IniFile(strSettings)
         objSettings.WriteInteger("Settings", "RunCounter", 19)
 
         m_blnCommandLine = False

@@ -29,7 +29,7 @@ Public Class modCommandLineTests
         File.Delete(m_strSettings)
         SetupDefaultSettingsINIfile()
 
-        Dim objSettings As New Class1.IniFile(m_strSettings)
+        Dim objSettings As New IniFiles.IniFile(m_strSettings)
         Assert.Equal("Microsoft Access 97", objSettings.GetString("IDCode8", "Name", ""))
         Assert.Equal(20, objSettings.GetInteger("Settings", "RunCounter", 0))
     End Sub
@@ -53,7 +53,7 @@ Public Class modCommandLineTests
         Process.Start("chmod", "+x " & strAccess).WaitForExit()
         File.Delete(m_strSettings)
         SetupDefaultSettingsINIfile()
-        Dim objSettings As New Class1.IniFile(m_strSettings)
+        Dim objSettings As New IniFiles.IniFile(m_strSettings)
         objSettings.WriteInteger("Settings", "RunCounter", 1)
         objSettings.WriteString("Settings", "Version10", strAccess)
 

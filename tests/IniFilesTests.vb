@@ -1,10 +1,10 @@
-Public Class Class1Tests
+Public Class IniFilesTests
 
     <Fact>
     Public Sub WriteReplacesKeysInPlaceAndReadsGiveDefaults()
         Dim strPath As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         File.WriteAllLines(strPath, {"[One]", "Key=old", "Other=1", "", "[Two]", "Count=x"})
-        Dim objIni As New Class1.IniFile(strPath)
+        Dim objIni As New IniFiles.IniFile(strPath)
 
         objIni.WriteString("one", "KEY", "new")
         objIni.WriteInteger("One", "Added", 5)

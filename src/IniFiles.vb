@@ -1,4 +1,4 @@
-Public Class Class1
+Public Class IniFiles
 
     ''' <summary>
     ''' An INI file (such as Settings.ini): "key=value" lines under "[section]" headers. Section and
