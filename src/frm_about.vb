@@ -5,8 +5,8 @@ Public Class frm_about
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Donate.Click
-        On Error GoTo L1
+    Private Sub btn_Donate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Donate.Click
+        On Error GoTo ErrHandler
 
         Dim strProgramVersion As String
         Dim strURL As String
@@ -15,13 +15,13 @@ Public Class frm_about
 
         strURL = "https://www.paypal.com/cgi-bin/webscr?cmd=_xclick&business=donate%40telneto%2eexample&item_name=Donation%20for%20%22MDB%20Version%20Checker%20v" & strProgramVersion & "%22&no_shipping=1&cn=Comments%2fFeedback&tax=0&currency_code=GBP&bn=PP%2dDonationsBF&charset=UTF%2d8"
         Call Process.Start(strURL)
-L0:
+ExitHere:
         Exit Sub
 
-L1:
+ErrHandler:
         MsgBox("An error occurred trying to open an internet browser session." & vbNewLine & vbNewLine & "Donations can be made using PayPal (www.Paypal.com) to donate@telneto.example", MsgBoxStyle.Critical, "Cannot open Internet browser")
-        ' Resume clears the error before leaving through L0.
-        Resume L0
+        ' Resume clears the error before leaving through ExitHere.
+        Resume ExitHere
     End Sub
 
     Private Sub frm_about_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

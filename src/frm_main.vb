@@ -40,14 +40,14 @@ Friend Class frm_main
 	End Property
 
 	Private Sub cmd_Browse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_Browse.Click
-		Dim m_return As modCommandLine.OPENFILENAME
-		Dim Num As Integer
+		Dim OP As modCommandLine.OPENFILENAME
+		Dim lRet As Integer
 		
 		On Error GoTo ErrHandler
 		
-		With m_return
+		With OP
 			' The API reads this size to identify the structure layout.
-			.lStructSize = Len(m_return)
+			.lStructSize = Len(OP)
 			.hwndOwner = DefInstance.Handle.ToInt32
 			.hInstance = Microsoft.VisualBasic.Compatibility.VB6.GetHInstance.ToInt32
 			' Filter entries are NUL-separated description and pattern pairs.
@@ -61,11 +61,11 @@ Friend Class frm_main
 			.flags = &H0
 		End With
 		
-		Num = modCommandLine.GetOpenFileName(m_return)
+		lRet = modCommandLine.GetOpenFileName(OP)
 		
 		' Zero means the dialog was cancelled or failed, so the path is left unchanged.
-		If Num <> 0 Then
-			txt_databasePath.Text = Trim(m_return.lpstrFile)
+		If lRet <> 0 Then
+			txt_databasePath.Text = Trim(OP.lpstrFile)
 		End If
 		
 ExitHere: 
@@ -131,7 +131,7 @@ ErrorHandler:
         Resume ExitHere
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
+    Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
         Application.Exit()
     End Sub
 

@@ -57,7 +57,7 @@ Module modCommandLine
 	<STAThread()> _
 	Public Sub main(ByVal cmdargs() As String)
 		On Error GoTo ErrorHandler
-        Dim tempstring As String
+        Dim strMDBPath As String
 		
 		' The settings file is created before any branch reads it.
 		If Not System.IO.File.Exists(AppPath & "Settings.ini") Then
@@ -67,12 +67,12 @@ Module modCommandLine
 		'Check if the program has been started with a command line parameter
 		If UBound(cmdargs) >= 0 Then
 			
-			tempstring = cmdargs(0)
+			strMDBPath = cmdargs(0)
 			
 	
 			m_blnCommandLine = True
-			m_MDBFileName = GetFileName(tempstring)
-			OpenMDBFile(tempstring)
+			m_MDBFileName = GetFileName(strMDBPath)
+			OpenMDBFile(strMDBPath)
 		Else
 			
 			'If it has not, just start the main form
@@ -96,12 +96,12 @@ ErrorHandler:
 		
 		'open the main form if no database has been passed to the app as a command line parameter
 		
-		Dim frm_main As New frm_main
+		Dim frmMain As New frm_main
 		' The shown window is the default instance, so the file dialogs take it as their owner.
-		MDBVersionChecker.frm_main.DefInstance = frm_main
-		frm_main.txt_databasePath.Text = ""
+		frm_main.DefInstance = frmMain
+		frmMain.txt_databasePath.Text = ""
 		' ShowDialog blocks until the form closes.
-		frm_main.ShowDialog()
+		frmMain.ShowDialog()
 ExitHere:
 		Exit Function
 		
@@ -130,7 +130,7 @@ ErrorHandler:
 			Exit Function
 		End If
 		
-		m_mdbFileName = GetFileName(strMDBPath)
+		m_MDBFileName = GetFileName(strMDBPath)
 		
 		If intdbversion = 99 Then
 			MsgBox("You have not selected a database file!", MsgBoxStyle.Exclamation, m_strMsgBoxTitle)
@@ -152,8 +152,8 @@ ErrorHandler:
 		' A missing RunCounter reads as 20, so the about form shows on first use. The counter is
 		' then stored as 1.
 		If m_intRunCounter >= 20 Then
-			Dim frm_about As New frm_about
-			frm_about.ShowDialog()
+			Dim dlgAbout As New frm_about
+			dlgAbout.ShowDialog()
 			m_intRunCounter = "1"
 			objsettings.WriteInteger("Settings", "RunCounter", m_intRunCounter)
 		End If
@@ -390,16 +390,16 @@ Errsub:
 			' under 20 bytes are reported as 0.
 			Case 3343
 				
-				Dim intINIVersion As Short
+				Dim intFileNumber As Short
 				
-				intINIVersion = FreeFile ' Open the file to Read.
-				FileOpen(intINIVersion, argmdbFileName, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
+				intFileNumber = FreeFile ' Open the file to Read.
+				FileOpen(intFileNumber, argmdbFileName, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 				
-				If LOF(intINIVersion) < 20 Then
+				If LOF(intFileNumber) < 20 Then
 					GetCreatedVersion = 0
 				Else
-					Seek(intINIVersion, 5) 'Move to the file info that indicates if this is an access 2.0 db or not
-					strSummaryInfo = InputString(intINIVersion, 15)
+					Seek(intFileNumber, 5) 'Move to the file info that indicates if this is an access 2.0 db or not
+					strSummaryInfo = InputString(intFileNumber, 15)
 					If strSummaryInfo = "Standard Jet DB" Then
 						' -1 has no IDCode section in the default settings, so the caller finds no
 						' name and reports the file as invalid.
@@ -409,7 +409,7 @@ Errsub:
 					End If
 				End If
 				
-				FileClose(intINIVersion)
+				FileClose(intFileNumber)
 				
 				Exit Function
 				
