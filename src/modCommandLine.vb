@@ -10,7 +10,7 @@ Module modCommandLine
     ''' up would leave the title empty.
     ''' </summary>
     Public m_strMsgBoxTitle As String = m_strApplicationName
-	Public m_strProgramFiles As String = System.environment.getfolderpath(System.environment.specialfolder.programfiles) 
+	Public m_strProgramFiles As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles) 
 	Public m_blnCommandLine As Boolean
 	Public m_versionnumber As Long
 	Public m_strVersion As String
@@ -113,7 +113,6 @@ ErrorHandler:
 	Public Function OpenMDBFile(ByVal strMDBPath As String)
 		On Error GoTo ErrorHandler
 		
-		Dim strFileName As String
 		Dim intdbversion As Integer
 		Dim taskPID As Long
 		Dim objsettings As IniFiles.IniFile
@@ -121,8 +120,7 @@ ErrorHandler:
 		
 		strLocationofOfficeApp = ""
 		
-		strFileName = strMDBPath
-		intdbversion = GetCreatedVersion(strFileName)
+		intdbversion = GetCreatedVersion(strMDBPath)
 		
 		
 		If Not System.IO.File.Exists(strMDBPath) Then
@@ -154,7 +152,7 @@ ErrorHandler:
 		If m_intRunCounter >= 20 Then
 			Dim dlgAbout As New frm_about
 			dlgAbout.ShowDialog()
-			m_intRunCounter = "1"
+			m_intRunCounter = 1
 			objsettings.WriteInteger("Settings", "RunCounter", m_intRunCounter)
 		End If
 		
@@ -280,7 +278,7 @@ ErrorHandler:
 		OP.nMaxFile = 255
 		OP.lpstrFileTitle = Space(254)
 		OP.nMaxFileTitle = 255
-		OP.lpstrInitialDir = System.environment.getfolderpath(system.environment.specialfolder.programfiles)
+		OP.lpstrInitialDir = m_strProgramFiles
 		OP.lpstrTitle = "Select the " & m_strVersion & " application."
 		OP.flags = 0
 		
